@@ -86,19 +86,19 @@ Public Class FrmHauptformTests
     Public Sub Install_WithoutTheInstaller_ShowsTheErrorAndKeepsTheWindow()
         WithForm("PC-IQ150",
             Sub(form)
-                Dim dialogs As New List(Of String)
+                Dim dialogs = 0
                 Using closer As New System.Windows.Forms.Timer With {.Interval = 200}
                     AddHandler closer.Tick,
                         Sub()
                             For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(open) open IsNot form).ToList()
-                                dialogs.Add(dialog.Text)
+                                dialogs += 1
                                 dialog.Close()
                             Next
                         End Sub
                     closer.Start()
                     form.btnIQ150.PerformClick()
                 End Using
-                Assert.Equal(1, dialogs.Count)
+                Assert.Equal(1, dialogs)
                 Assert.True(form.Visible)
             End Sub)
     End Sub
