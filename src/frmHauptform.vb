@@ -25,6 +25,8 @@ Public Class frmHauptform
             Setup.StartInfo.Arguments = "/passive"
             Setup.Start()
             Setup.WaitForExit()
+            ' Windows Installer succeeds with 0, or with 3010 or 1641 where a restart is needed or begun.
+            If Setup.ExitCode <> 0 AndAlso Setup.ExitCode <> 3010 AndAlso Setup.ExitCode <> 1641 Then Throw New Exception("Treiberinstallation fehlgeschlagen (Fehlercode " & Setup.ExitCode & ")")
             MsgBox("Treiber erfolgreich installiert")
             Me.Close()
         Catch ex As Exception
@@ -39,6 +41,8 @@ Public Class frmHauptform
             Setup.StartInfo.Arguments = "/s"
             Setup.Start()
             Setup.WaitForExit()
+            ' DPInst returns counts of driver packages, with the top bit set where one could not be installed.
+            If (Setup.ExitCode And &H80000000) <> 0 Then Throw New Exception("Treiberinstallation fehlgeschlagen (Fehlercode 0x" & Hex(Setup.ExitCode) & ")")
             MsgBox("Treiber erfolgreich installiert")
             Me.Close()
         Catch ex As Exception

@@ -58,14 +58,17 @@ Public Class FrmHauptformTests
             End Sub)
     End Sub
 
-    ' Starts the built program beside the installers' stand-ins, presses the button at
-    ' buttonX, confirms the message and expects the window to close.
+    ' Starts the built program beside the installers' stand-ins, which exit with exitCode,
+    ' presses the button at buttonX and confirms the message; the window closes only where
+    ' the installer succeeded (DPInst's 1 counts one driver package installed).
     <Theory>
-    <InlineData("PC-IQ330", 78, "Setup.msi /passive")>
-    <InlineData("PC-IQ150", 234, "DPInst.exe /s")>
-    Public Sub Install_RunsTheInstallerReportsSuccessAndCloses(ByVal hostName As String, ByVal buttonX As Integer, ByVal installerLine As String)
+    <InlineData("PC-IQ330", 78, "Setup.msi /passive", 0, True)>
+    <InlineData("PC-IQ150", 234, "DPInst.exe /s", 1, True)>
+    <InlineData("PC-IQ330", 78, "Setup.msi /passive", 1, False)>
+    Public Sub Install_RunsTheInstallerAndClosesOnlyOnSuccess(ByVal hostName As String, ByVal buttonX As Integer, ByVal installerLine As String, ByVal exitCode As Integer, ByVal closes As Boolean)
         Dim start As New ProcessStartInfo("unshare", "--uts sh -c 'hostname " & hostName & " && exec mono DriverSetup.exe'") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        start.EnvironmentVariables("INSTALLER_EXIT_CODE") = exitCode.ToString()
         Using program = Process.Start(start)
             Try
                 Dim ofProgram = "search --sync --onlyvisible --pid " & program.Id & " --name "
@@ -73,7 +76,8 @@ Public Class FrmHauptformTests
                 Xdotool("mousemove --window " & window & " " & buttonX & " 97 click 1")
                 Xdotool(ofProgram & "'^DriverSetup$'")
                 Xdotool("key Return")
-                Assert.True(program.WaitForExit(20000))
+                Assert.Equal(closes, program.WaitForExit(If(closes, 20000, 3000)))
+                If Not closes Then program.Kill()
                 Assert.Equal(installerLine, program.StandardOutput.ReadToEnd().Trim())
             Finally
                 If Not program.HasExited Then program.Kill()
